@@ -1182,9 +1182,10 @@ Timeout:
     End Sub
 
     ''' <summary>
-    ''' Probes every port name at 38400 baud with "@#$". A reply containing "V2" selects the new
-    ''' layout (verst 1). A reply containing "V1" selects the old layout (verst 0). Any other reply
-    ''' closes that port.
+    ''' Probes the port names in turn at 38400 baud with "@#$" and stops at the first that answers,
+    ''' or at once if SerialPort1 is still open. A reply containing "V2" selects the new layout
+    ''' (verst 1). A reply containing "V1" selects the old layout (verst 0). Any other reply closes
+    ''' that port.
     ''' </summary>
     Sub TryConnection()
         Dim TempStatus As String
@@ -1193,6 +1194,7 @@ Timeout:
         Dim Port As String
         SerialPort1.BaudRate = 38400
         For Each Port In TempPorts
+            If SerialPort1.IsOpen Then Exit For
             SerialPort1.PortName = Port
             Try
                 If SerialPort1.IsOpen = False Then
@@ -1329,8 +1331,9 @@ Timeout:
         If SerialPort1.IsOpen Then SerialPort1.Close()
         Timer1.Stop()
         Timer1.Enabled = False
-        ' Application.Exit closes every open form of the program, not only this one.
-        Application.Exit()
+        ' Application.Exit closes every open form of the program, not only this one. Under Mono it
+        ' raises this event again, so it is called only when the close did not come from it.
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
 
     ''' <summary>
