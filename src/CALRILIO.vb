@@ -1373,6 +1373,9 @@ Timeout:
         Catch ex As System.IO.IOException '
             LostConnection()
             Exit Sub
+        Catch ex As System.TimeoutException ' Mono's Write on a port that has gone away
+            LostConnection()
+            Exit Sub
         End Try
         ' Reached only when no exception ended the tick.
         Timer1.Start() 'runs continuously repeatedly

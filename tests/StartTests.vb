@@ -1,0 +1,58 @@
+<Order(1)>
+Public Class StartTests
+
+    ''' <summary>
+    ''' Runs the program's own application framework on a thread of its own, so that its default
+    ''' instances and the Application.Exit that closing the main window calls stay apart from the
+    ''' other tests. check runs once the splash has gone and the main window has read the
+    ''' controller; the window is then closed and the program's main form returned.
+    ''' </summary>
+    Public Shared Function RunProgram(ByVal check As Action(Of CALRILIO)) As CALRILIO
+        Dim failure As Exception = Nothing
+        Dim sawSplash As Boolean = False
+        Dim main As CALRILIO = Nothing
+        Dim t As New Threading.Thread(
+            Sub()
+                Dim poll As New Timer With {.Interval = 200}
+                AddHandler poll.Tick,
+                    Sub()
+                        Dim app = WindowsApplication1.My.Application
+                        main = WindowsApplication1.My.Forms.CALRILIO
+                        If app.SplashScreen IsNot Nothing Then sawSplash = sawSplash Or TypeOf app.SplashScreen Is Splash AndAlso app.SplashScreen.Visible
+                        If Not main.Visible OrElse app.SplashScreen IsNot Nothing OrElse Not main.Timer1.Enabled Then Exit Sub
+                        poll.Stop()
+                        Try
+                            check(main)
+                        Catch ex As Exception
+                            failure = ex
+                        End Try
+                        main.Close()
+                    End Sub
+                poll.Start()
+                WindowsApplication1.My.Application.Run(New String() {})
+            End Sub)
+        t.Start()
+        Assert.IsTrue(t.Join(60000), "the program did not end")
+        If failure IsNot Nothing Then Throw failure
+        Assert.IsTrue(sawSplash, "no splash before the main window")
+        Return main
+    End Function
+
+    <Test> Public Sub Start_ConnectsAndReadsEverySetting()
+        RunProgram(Sub(main)
+                       Assert.IsTrue(main.MainMenuStrip.Visible)
+                       Assert.AreEqual("Connection Established", main.lblStatus.Text)
+                       Assert.AreEqual("V2.00", main.lblVersion.Text)
+                       Dim shown = {main.polesTB, main.digRPMTB, main.lowLimTB, main.uppLimTB, main.kpTB, main.kiTB, main.gainTB, main.kdpTB, main.rampTB, main.ivTB, main.spTB, main.speedTb}.Select(Function(box) box.Text)
+                       Assert.AreEqual({"8", "1500", "100", "4000", "50", "5", "10", "100", "10", "20", "1500", "0"}, shown)
+                       Assert.IsTrue(main.digitalRB.Checked And main.cwRB.Checked And main.brakeRB.Checked)
+                   End Sub)
+    End Sub
+
+    <Test> Public Sub Close_ClosesThePortAndEnds()
+        Dim main = RunProgram(Sub(m) Assert.IsTrue(m.SerialPort1.IsOpen))
+        Assert.IsFalse(main.SerialPort1.IsOpen)
+        Assert.IsTrue(main.IsDisposed)
+    End Sub
+
+End Class
