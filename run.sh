@@ -20,7 +20,7 @@ sleep 2
 export LD_PRELOAD=$PWD/stubs/lib/libptyioctl.so LD_LIBRARY_PATH=$PWD/stubs/lib${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}
 if [ "$mode" = test ]; then
     packages=$(dotnet nuget locals global-packages -l | sed "s/^global-packages: //")
-    run=(mono "$packages/nunit.consolerunner/3.16.3/tools/nunit3-console.exe" tests/bin/Debug/net48/Tests.dll --noresult)
+    run=(mono "$packages/nunit.consolerunner/3.16.3/tools/nunit3-console.exe" tests/bin/Debug/net48/Tests.dll --noresult "${@:2}")
 else
     run=(mono src/bin/Debug/net48/WindowsApplication1.exe)
 fi

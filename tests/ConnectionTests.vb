@@ -3,14 +3,20 @@ Public Class ConnectionTests
 
     <Test> Public Sub Connect_DisconnectClearsAndConnectReads()
         Dim main = Connected()
-        Later(Sub() WindowsApplication1.My.Forms.Connect.CloseBtn.PerformClick() : WindowsApplication1.My.Forms.Connect.Close())
+        Later(Sub()
+                  WindowsApplication1.My.Forms.Connect.CloseBtn.PerformClick()
+                  WindowsApplication1.My.Forms.Connect.Close()
+              End Sub)
         main.ConnectToolStripMenuItem1.PerformClick()
         Assert.AreEqual("Not Connected", main.lblStatus.Text)
         Assert.IsFalse(main.SerialPort1.IsOpen)
         Assert.AreEqual("", main.kpTB.Text & main.polesTB.Text & main.spTB.Text)
 
         Dim said = MessagesOf(Sub()
-                                  Later(Sub() WindowsApplication1.My.Forms.Connect.connectBtn.PerformClick() : WindowsApplication1.My.Forms.Connect.Close())
+                                  Later(Sub()
+                                            WindowsApplication1.My.Forms.Connect.connectBtn.PerformClick()
+                                            WindowsApplication1.My.Forms.Connect.Close()
+                                        End Sub)
                                   main.ConnectToolStripMenuItem1.PerformClick()
                               End Sub)
         Assert.AreEqual("Please select a COM Port!", said)
@@ -45,8 +51,9 @@ Public Class ConnectionTests
                   End Sub)
             main.DefineAxisToolStripMenuItem.PerformClick()
             Assert.AreEqual(axis, main.axis)
-            Assert.AreEqual(axis, Holds("%".Substring(0, 0)).Length.ToString().Substring(0, 0) & axis)
+            Assert.AreEqual(axis, Holds("%", ""))
             Assert.AreEqual("P8", Holds("VP"))
+            Assert.AreEqual("", Holds("VP", If(axis = "0", "12", "0")))
         Next
     End Sub
 
@@ -78,6 +85,19 @@ Public Class ConnectionTests
         Finally
             If Not standin.HasExited Then standin.Kill()
         End Try
+    End Sub
+
+End Class
+
+<Order(9)>
+Public Class CloseTests
+
+    <Test> Public Sub Close_ClosesThePortAndEveryWindow()
+        Dim main = Connected()
+        main.Close()
+        Assert.IsFalse(main.SerialPort1.IsOpen)
+        Assert.IsTrue(main.IsDisposed)
+        Assert.AreEqual(0, Application.OpenForms.Count)
     End Sub
 
 End Class

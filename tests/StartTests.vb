@@ -2,22 +2,20 @@
 Public Class StartTests
 
     ''' <summary>
-    ''' Runs the program's own application framework on a thread of its own, so that its default
-    ''' instances and the Application.Exit that closing the main window calls stay apart from the
-    ''' other tests. check runs once the splash has gone and the main window has read the
-    ''' controller; the window is then closed and the program's main form returned.
+    ''' Runs the program's own application framework, which runs once a process, on a thread of
+    ''' its own. check runs once the splash has gone and the main window has read the controller;
+    ''' the window is then closed, which must end the program.
     ''' </summary>
-    Public Shared Function RunProgram(ByVal check As Action(Of CALRILIO)) As CALRILIO
+    Public Shared Sub RunProgram(ByVal check As Action(Of CALRILIO))
         Dim failure As Exception = Nothing
         Dim sawSplash As Boolean = False
-        Dim main As CALRILIO = Nothing
         Dim t As New Threading.Thread(
             Sub()
                 Dim poll As New Timer With {.Interval = 200}
                 AddHandler poll.Tick,
                     Sub()
                         Dim app = WindowsApplication1.My.Application
-                        main = WindowsApplication1.My.Forms.CALRILIO
+                        Dim main As CALRILIO = WindowsApplication1.My.Forms.CALRILIO
                         If app.SplashScreen IsNot Nothing Then sawSplash = sawSplash Or TypeOf app.SplashScreen Is Splash AndAlso app.SplashScreen.Visible
                         If Not main.Visible OrElse app.SplashScreen IsNot Nothing OrElse Not main.Timer1.Enabled Then Exit Sub
                         poll.Stop()
@@ -35,8 +33,7 @@ Public Class StartTests
         Assert.IsTrue(t.Join(60000), "the program did not end")
         If failure IsNot Nothing Then Throw failure
         Assert.IsTrue(sawSplash, "no splash before the main window")
-        Return main
-    End Function
+    End Sub
 
     <Test> Public Sub Start_ConnectsAndReadsEverySetting()
         RunProgram(Sub(main)
@@ -47,12 +44,6 @@ Public Class StartTests
                        Assert.AreEqual({"8", "1500", "100", "4000", "50", "5", "10", "100", "10", "20", "1500", "0"}, shown)
                        Assert.IsTrue(main.digitalRB.Checked And main.cwRB.Checked And main.brakeRB.Checked)
                    End Sub)
-    End Sub
-
-    <Test> Public Sub Close_ClosesThePortAndEnds()
-        Dim main = RunProgram(Sub(m) Assert.IsTrue(m.SerialPort1.IsOpen))
-        Assert.IsFalse(main.SerialPort1.IsOpen)
-        Assert.IsTrue(main.IsDisposed)
     End Sub
 
 End Class

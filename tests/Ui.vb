@@ -79,13 +79,13 @@ Public Module Ui
     End Sub
 
     ''' <summary>
-    ''' Asks the controller over the program's own port, with polling held off; returns the reply
-    ''' without its CR.
+    ''' Asks the controller over the program's own port, at the program's axis unless another
+    ''' address is given, with polling held off; returns the reply without its CR.
     ''' </summary>
-    Public Function Holds(ByVal query As String) As String
+    Public Function Holds(ByVal query As String, Optional ByVal address As String = Nothing) As String
         Dim polling As Boolean = Main.Timer1.Enabled
         Main.Timer1.Stop()
-        Main.SerialPort1.Write("@" & Main.axis & query & vbCr)
+        Main.SerialPort1.Write("@" & If(address, Main.axis) & query & vbCr)
         Dim reply As String = Main.ReceiveAscii().TrimEnd(ChrW(13))
         If polling Then Main.Timer1.Start()
         Return reply
