@@ -1276,7 +1276,8 @@ Timeout:
         Dim dummy As Integer
         Dim browser As String = "open"
         Dim Location As String = "http://www.motorvendor.example"
-        dummy = ShellExecute(Me.Handle.ToInt32, browser, Location, Nothing, "", 0)
+        ' "" rather than Nothing for the parameters: Mono cannot pass Nothing to a Declare's String.
+        dummy = ShellExecute(Me.Handle.ToInt32, browser, Location, "", "", 0)
         ' Win32 ShellExecute returns a value greater than 32 on success.
         If dummy < 32 Then MsgBox("There was an error trying to open the web site", MsgBoxStyle.Critical)
     End Sub
@@ -1285,7 +1286,7 @@ Timeout:
         Dim dummy As Integer
         Dim browser As String = "open"
         Dim Location As String = My.Application.Info.DirectoryPath & "\L011213 - MDC100-050101USB.pdf"
-        dummy = ShellExecute(Me.Handle.ToInt32, browser, Location, Nothing, "", 0)
+        dummy = ShellExecute(Me.Handle.ToInt32, browser, Location, "", "", 0)
         ' Same test as the web link: a result below 32 shows the error box.
         If dummy < 32 Then MsgBox("There was an error trying to open the file", MsgBoxStyle.Critical)
     End Sub
