@@ -92,10 +92,17 @@ Public Module Ui
     End Function
 
     ''' <summary>
+    ''' Raises one of control's protected On... events, as a key or a change of focus would.
+    ''' </summary>
+    Public Sub Raise(ByVal control As Control, ByVal name As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {e})
+    End Sub
+
+    ''' <summary>
     ''' Puts text in box as typing would, raising its KeyUp filter.
     ''' </summary>
     Public Sub Type(ByVal box As TextBox, ByVal text As String)
         box.Text = text
-        GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyEventArgs(Keys.None)})
+        Raise(box, "OnKeyUp", New KeyEventArgs(Keys.None))
     End Sub
 End Module
