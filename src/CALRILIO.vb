@@ -112,6 +112,9 @@ Public Class CALRILIO
             NewByte = SerialPort1.BytesToRead
         Loop
 
+        ' A handler run during the pauses may have taken the reply; Mono's ReadExisting would then
+        ' wait for ever.
+        If SerialPort1.BytesToRead = 0 Then GoTo Timeout
         Reading = SerialPort1.ReadExisting
         Return Reading
 
@@ -139,6 +142,7 @@ Timeout:
         Dim Errors As Integer
         Dim DisplayedErrors As String
 
+        Timer1.Stop() ' as in readBtn_Click, so that polling does not take the reply
         SerialPort1.Write("@" + axis + "!" + Chr(13)) 'pause 0.05, and read back a call to error can be done this way also @!
         pause(0.05)
         ' The reply is a bit mask. Each test below removes one bit, from 256 down to 1. Example:
@@ -187,6 +191,7 @@ Timeout:
         MsgBox(DisplayedErrors)
         ' Focus() is called for its effect; the Boolean compared with False is discarded.
         Me.errBtn.Focus.Equals(False) 'this prevents mouse over highlight of the button
+        Timer1.Start()
 
     End Sub
 
