@@ -142,7 +142,10 @@ Timeout:
         Dim Errors As Integer
         Dim DisplayedErrors As String
 
-        Timer1.Stop() ' as in readBtn_Click, so that polling does not take the reply
+        ' As in readBtn_Click, polling is held off so that it neither takes nor joins the reply; a
+        ' click during a poll's pause finds that poll's reply waiting, which is dropped.
+        Timer1.Stop()
+        SerialPort1.DiscardInBuffer()
         SerialPort1.Write("@" + axis + "!" + Chr(13)) 'pause 0.05, and read back a call to error can be done this way also @!
         pause(0.05)
         ' The reply is a bit mask. Each test below removes one bit, from 256 down to 1. Example:
