@@ -180,6 +180,10 @@ Public Class MotorTests
         Assert.AreEqual("32: Bad Integrator range. Range is 0-10" & nl & "16: Bad Proportional range. Range is 0-150" & nl & "8: Poles have to be even numbers in 2-12 range" & nl,
                         MessagesOf(Sub() main.errBtn.PerformClick()))
         Assert.AreEqual({"KP50", "KI5", "P8"}, {Holds("VKP"), Holds("VKI"), Holds("VP")})
+        main.kpBtn.PerformClick()
+        main.SerialPort1.Write("@" & main.axis & "VS" & vbCr)
+        WaitUntil(Function() main.SerialPort1.BytesToRead > 0)
+        Assert.AreEqual("16: Bad Proportional range. Range is 0-150" & nl, MessagesOf(Sub() main.errBtn.PerformClick()), "a poll's reply was waiting")
     End Sub
 
 End Class
