@@ -84,6 +84,7 @@ Public Class ConnectionTests
             Assert.AreEqual("", main.spTB.Text & main.kpTB.Text)
         Finally
             If Not standin.HasExited Then standin.Kill()
+            IO.File.Delete("/dev/ttyUSB7")
         End Try
     End Sub
 
