@@ -3,8 +3,8 @@ Public Class MotorTests
 
     Private Shared ReadOnly Enter As New KeyPressEventArgs(ChrW(13))
 
-    Private Shared Sub Keys(ByVal main As CALRILIO, ByVal key As Keys)
-        Raise(main, "OnKeyDown", New KeyEventArgs(Windows.Forms.Keys.Control Or key))
+    Private Shared Sub CtrlKey(ByVal main As CALRILIO, ByVal key As Keys)
+        Raise(main, "OnKeyDown", New KeyEventArgs(Keys.Control Or key))
     End Sub
 
     ''' <summary>
@@ -23,18 +23,18 @@ Public Class MotorTests
         main.brakeBtn.PerformClick()
         Assert.AreEqual("M0", Holds("VM"))
         Assert.AreEqual("ST.", Holds("VST"))
-        Keys(main, Windows.Forms.Keys.S)
+        CtrlKey(main, Keys.S)
         Assert.AreEqual("M1500", Holds("VM"))
         main.freewheelRB.Checked = True
         Assert.AreEqual("ST.", Holds("VST"), "the setting waits for Stop while the motor turns")
-        Keys(main, Windows.Forms.Keys.N)
+        CtrlKey(main, Keys.N)
         Assert.AreEqual("M0", Holds("VM"))
         Assert.AreEqual("ST,", Holds("VST"))
         WaitUntil(Function() main.speedTb.Text = "0")
         main.brakeRB.Checked = True
         Assert.AreEqual("ST.", Holds("VST"))
-        Keys(main, Windows.Forms.Keys.S)
-        Keys(main, Windows.Forms.Keys.B)
+        CtrlKey(main, Keys.S)
+        CtrlKey(main, Keys.B)
         Assert.AreEqual("M0", Holds("VM"))
         main.ccwRB.Checked = True
         Assert.AreEqual("D-", Holds("VD"))
@@ -151,7 +151,7 @@ Public Class MotorTests
         Assert.IsTrue(main.ccwRB.Checked)
         main.SerialPort1.Write("@" & main.axis & "T40" & vbCr)
         main.SerialPort1.Write("@" & main.axis & "+" & vbCr)
-        Keys(main, Windows.Forms.Keys.R)
+        CtrlKey(main, Keys.R)
         Assert.AreEqual("40", main.rampTB.Text)
         Assert.IsTrue(main.cwRB.Checked)
     End Sub

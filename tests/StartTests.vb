@@ -16,7 +16,7 @@ Public Class StartTests
                     Sub()
                         Dim app = WindowsApplication1.My.Application
                         Dim main As CALRILIO = WindowsApplication1.My.Forms.CALRILIO
-                        If app.SplashScreen IsNot Nothing Then sawSplash = sawSplash Or TypeOf app.SplashScreen Is Splash AndAlso app.SplashScreen.Visible
+                        If TypeOf app.SplashScreen Is Splash AndAlso app.SplashScreen.Visible Then sawSplash = True
                         If Not main.Visible OrElse app.SplashScreen IsNot Nothing OrElse Not main.Timer1.Enabled Then Exit Sub
                         poll.Stop()
                         Try
