@@ -1377,7 +1377,11 @@ Timeout:
                 Exit Sub
             End If
         Catch ex As System.InvalidOperationException
-            LostConnection()
+            If Not Me.IsDisposed Then LostConnection() : Exit Sub
+            ' The window was closed during a pause, whose DoEvents took the quit message (Mono). It
+            ' is posted again, to a window that still exists rather than the closed main form.
+            My.Application.ApplicationContext.MainForm = Nothing
+            Application.Exit()
             Exit Sub
         Catch ex As System.IO.IOException '
             LostConnection()
