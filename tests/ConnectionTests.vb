@@ -93,9 +93,12 @@ End Class
 <Order(9)>
 Public Class CloseTests
 
-    <Test> Public Sub Close_ClosesThePortAndEveryWindow()
+    <Test> Public Sub Close_DuringAPollClosesThePortAndEveryWindowQuietly()
         Dim main = Connected()
-        main.Close()
+        Assert.AreEqual("", MessagesOf(Sub()
+                                           CloseDuringAPoll(main)
+                                           WaitUntil(Function() main.IsDisposed)
+                                       End Sub))
         Assert.IsFalse(main.SerialPort1.IsOpen)
         Assert.IsTrue(main.IsDisposed)
         Assert.AreEqual(0, Application.OpenForms.Count)

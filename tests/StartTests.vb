@@ -4,7 +4,7 @@ Public Class StartTests
     ''' <summary>
     ''' Runs the program's own application framework, which runs once a process, on a thread of
     ''' its own. check runs once the splash has gone and the main window has read the controller;
-    ''' the window is then closed, which must end the program.
+    ''' the window is then closed during a poll, which must end the program with no message box.
     ''' </summary>
     Public Shared Sub RunProgram(ByVal check As Action(Of CALRILIO))
         Dim failure As Exception = Nothing
@@ -24,7 +24,7 @@ Public Class StartTests
                         Catch ex As Exception
                             failure = ex
                         End Try
-                        main.Close()
+                        CloseDuringAPoll(main)
                     End Sub
                 poll.Start()
                 WindowsApplication1.My.Application.Run(New String() {})

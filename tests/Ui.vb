@@ -35,6 +35,20 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' Closes main as a user's click arrives while connected: during a poll's pause, which is while
+    ''' Timer1 is stopped (a tick stops it first).
+    ''' </summary>
+    Public Sub CloseDuringAPoll(ByVal main As CALRILIO)
+        Dim click As New Timer With {.Interval = 10}
+        AddHandler click.Tick, Sub()
+                                   If main.Timer1.Enabled Then Exit Sub
+                                   click.Dispose()
+                                   main.Close()
+                               End Sub
+        click.Start()
+    End Sub
+
+    ''' <summary>
     ''' Runs action once this thread pumps messages again, e.g. inside a modal dialog.
     ''' </summary>
     Public Sub Later(ByVal action As Action)
