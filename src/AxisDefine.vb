@@ -14,10 +14,12 @@ Public Class AxisDefine
 
     Private Sub tbAxis_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbAxis.TextChanged
         If Len(tbAxis.Text) > 2 Then
-            Dim txt As Byte
+            Dim txt As Integer
             ' Removes the character just typed, left of the caret, so the box never holds more
-            ' than two characters.
+            ' than two characters. Reassigning Text below runs this again with the caret at 0;
+            ' the last character is then removed, so a pasted number keeps its first two digits.
             txt = tbAxis.SelectionStart - 1
+            If txt < 0 Then txt = Len(tbAxis.Text) - 1
             tbAxis.Text = tbAxis.Text.Remove(txt, 1)
             tbAxis.Select(txt, 0)
         End If
@@ -30,6 +32,7 @@ Public Class AxisDefine
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
+        If tbAxis.Text = "" Then Exit Sub
         CALRILIO.SerialPort1.Write("@~" + tbAxis.Text + Chr(&HD))
         CALRILIO.axis = tbAxis.Text
         Me.Close()

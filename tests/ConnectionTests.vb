@@ -45,11 +45,15 @@ Public Class ConnectionTests
     <Test> Public Sub DefineAxis_LaterCommandsUseTheNewAxis()
         Dim main = Connected()
         For Each axis In {"12", "0"}
+            Dim pasted As String = Nothing
             Later(Sub()
+                      WindowsApplication1.My.Forms.AxisDefine.tbAxis.SelectedText = "1234"
+                      pasted = WindowsApplication1.My.Forms.AxisDefine.tbAxis.Text
                       WindowsApplication1.My.Forms.AxisDefine.tbAxis.Text = axis
                       WindowsApplication1.My.Forms.AxisDefine.btnOk.PerformClick()
                   End Sub)
             main.DefineAxisToolStripMenuItem.PerformClick()
+            Assert.AreEqual("12", pasted)
             Assert.AreEqual(axis, main.axis)
             Assert.AreEqual(axis, Holds("%", ""))
             Assert.AreEqual("P8", Holds("VP"))
