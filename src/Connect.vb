@@ -52,10 +52,16 @@ Public Class Connect
                 portComboBox.Enabled = True
             Else
 
+                ' A port left open by a failed attempt is closed first. A port that cannot be
+                ' opened, e.g. one in use, stays closed and is reported below.
+                CALRILIO.SerialPort1.Close()
                 CALRILIO.SerialPort1.PortName = portComboBox.Text
                 CALRILIO.SerialPort1.BaudRate = 38400
 
-                CALRILIO.SerialPort1.Open()
+                Try
+                    CALRILIO.SerialPort1.Open()
+                Catch ex As Exception
+                End Try
 
                 If CALRILIO.SerialPort1.IsOpen = True Then
 
@@ -88,9 +94,10 @@ Public Class Connect
 
                         temp = CALRILIO.ReceiveAscii
 
-                        ' The last character of the reply is dropped before the numeric check, and
-                        ' axis keeps its previous value if the rest is not numeric.
-                        If Len(temp) > 0 And Len(CDbl(temp) < 3) Then
+                        ' A one- or two-character reply loses its last character (the CR) before the
+                        ' numeric check, and axis keeps its previous value if the rest is not numeric.
+                        ' An empty or longer reply sets axis to "#".
+                        If Len(temp) > 0 And Len(temp) < 3 Then
                             temp = Microsoft.VisualBasic.Left(temp, Len(temp) - 1)
                             If IsNumeric(temp) Then CALRILIO.axis = temp
                         Else
@@ -129,6 +136,8 @@ Public Class Connect
                     End If
                 Else
                     MsgBox("Com Port does not Connect!")
+                    connectBtn.Enabled = True
+                    portComboBox.Enabled = True
                 End If
 
             End If

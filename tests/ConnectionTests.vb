@@ -12,17 +12,33 @@ Public Class ConnectionTests
         Assert.IsFalse(main.SerialPort1.IsOpen)
         Assert.AreEqual("", main.kpTB.Text & main.polesTB.Text & main.spTB.Text)
 
+        Dim enabledAgain As Boolean
         Dim said = MessagesOf(Sub()
                                   Later(Sub()
-                                            WindowsApplication1.My.Forms.Connect.connectBtn.PerformClick()
-                                            WindowsApplication1.My.Forms.Connect.Close()
+                                            Dim dialog = WindowsApplication1.My.Forms.Connect
+                                            dialog.connectBtn.PerformClick()
+                                            dialog.portComboBox.SelectedItem = "/dev/ttyS0"
+                                            dialog.connectBtn.PerformClick()
+                                            enabledAgain = dialog.connectBtn.Enabled And dialog.portComboBox.Enabled
+                                            dialog.Close()
                                         End Sub)
                                   main.ConnectToolStripMenuItem1.PerformClick()
                               End Sub)
-        Assert.AreEqual("Please select a COM Port!", said)
+        Assert.AreEqual("Please select a COM Port!Com Port does not Connect!", said)
+        Assert.IsTrue(enabledAgain)
 
+        ' A stray reply joins the axis reply, which is then not a plain number.
+        main.lblVersion.Text = ""
+        Dim stray As New Timer With {.Interval = 10}
+        AddHandler stray.Tick, Sub()
+                                   If main.lblVersion.Text = "" Then Exit Sub
+                                   stray.Dispose()
+                                   main.SerialPort1.Write("@#VP" & vbCr)
+                               End Sub
+        stray.Start()
         ConnectTo("/dev/ttyUSB0")
         Assert.AreEqual("Connection Established", main.lblStatus.Text)
+        Assert.AreEqual("#", main.axis)
         Assert.AreEqual("50", main.kpTB.Text)
         Assert.IsTrue(main.Panel3.Enabled And main.Timer1.Enabled)
     End Sub
