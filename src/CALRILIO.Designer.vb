@@ -227,7 +227,7 @@ Partial Class CALRILIO
         '
         Me.kiTB.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.kiTB.Location = New System.Drawing.Point(181, 57)
-        Me.kiTB.MaxLength = 2
+        Me.kiTB.MaxLength = 3
         Me.kiTB.Name = "kiTB"
         Me.kiTB.Size = New System.Drawing.Size(56, 22)
         Me.kiTB.TabIndex = 25

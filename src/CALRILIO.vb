@@ -601,7 +601,7 @@ Timeout:
             i = i + 1
         Loop
 
-        ' The check allows 0-255, but MaxLength 2 on kiTB limits entry to 0-99.
+        ' The check allows 0-255; MaxLength 3 on kiTB lets every value of it be typed.
         If Flag = True Then
             result = False
             Dim value As String

@@ -106,17 +106,22 @@ Public Module Ui
     End Function
 
     ''' <summary>
-    ''' Raises one of control's protected On... events, as a key or a change of focus would.
+    ''' Raises one of control's protected On... events, as a key or a change of focus would, or
+    ''' hands it a message through its WndProc.
     ''' </summary>
-    Public Sub Raise(ByVal control As Control, ByVal name As String, ByVal e As EventArgs)
+    Public Sub Raise(ByVal control As Control, ByVal name As String, ByVal e As Object)
         GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {e})
     End Sub
 
     ''' <summary>
-    ''' Puts text in box as typing would, raising its KeyUp filter.
+    ''' Types text into the emptied box a character (WM_CHAR) at a time, so its MaxLength holds as
+    ''' at the keyboard, then raises its KeyUp filter.
     ''' </summary>
     Public Sub Type(ByVal box As TextBox, ByVal text As String)
-        box.Text = text
+        box.Text = ""
+        For Each key As Char In text
+            Raise(box, "WndProc", Message.Create(box.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero))
+        Next
         Raise(box, "OnKeyUp", New KeyEventArgs(Keys.None))
     End Sub
 End Module
