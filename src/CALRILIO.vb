@@ -1372,7 +1372,7 @@ Timeout:
                 limS = limS.Trim(Chr(13))
                 If IsNumeric(limS) Then speedTb.Text = limS
             Else
-                If Timer1.Enabled = False Or connected = False Then Exit Sub
+                If connected = False Then Exit Sub
                 LostConnection()
                 Exit Sub
             End If
