@@ -9,6 +9,7 @@ Public Class StartTests
     Public Shared Sub RunProgram(ByVal check As Action(Of CALRILIO))
         Dim failure As Exception = Nothing
         Dim sawSplash As Boolean = False
+        Dim checked As Boolean = False
         Dim t As New Threading.Thread(
             Sub()
                 Dim poll As New Timer With {.Interval = 200}
@@ -19,6 +20,7 @@ Public Class StartTests
                         If TypeOf app.SplashScreen Is Splash AndAlso app.SplashScreen.Visible Then sawSplash = True
                         If Not main.Visible OrElse app.SplashScreen IsNot Nothing OrElse Not main.Timer1.Enabled Then Exit Sub
                         poll.Stop()
+                        checked = True
                         Try
                             check(main)
                         Catch ex As Exception
@@ -32,6 +34,7 @@ Public Class StartTests
         t.Start()
         Assert.IsTrue(t.Join(60000), "the program did not end")
         If failure IsNot Nothing Then Throw failure
+        Assert.IsTrue(checked, "the program ended before its main window connected and polled")
         Assert.IsTrue(sawSplash, "no splash before the main window")
     End Sub
 
