@@ -7,7 +7,8 @@ Public Class CALRILIO
     Private UpdateFormDelegate1 As UpdateFormDelegate
     Private msg As String = ""
     ''' <summary>
-    ''' Set only by TryConnection and LostConnection. Form1_Load and Timer1_Tick read it.
+    ''' Set by TryConnection, LostConnection and the Connect dialog. CALRILIO_Load and Timer1_Tick
+    ''' read it.
     ''' </summary>
     Public connected As Boolean = False
     Public Temp1 As String
@@ -56,10 +57,10 @@ Public Class CALRILIO
   As Integer
 
 
-    Protected Sub Form1_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Protected Sub CALRILIO_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Test = True
         StopRead = False
-        ' Lets Form1_KeyDown see the Ctrl shortcuts while a text box has focus.
+        ' Lets CALRILIO_KeyDown see the Ctrl shortcuts while a text box has focus.
         Me.KeyPreview = True
         ' 200 ms overrides the designer's 1000 ms. Timer1_Tick stops itself, so ticks never
         ' overlap.
@@ -1068,7 +1069,7 @@ Timeout:
     ''' <summary>
     ''' Ctrl+B and Ctrl+N both call brakeBtn_Click, which picks brake or freewheel from brakeRB.
     ''' </summary>
-    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub CALRILIO_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.S And e.Modifiers = Keys.Control Then
             strtBtn_Click(Me, New System.EventArgs())
         ElseIf e.KeyCode = Keys.C And e.Modifiers = Keys.Control Then
@@ -1133,7 +1134,7 @@ Timeout:
         End If
     End Sub
 
-    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub CALRILIO_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         SerialPort1.Close()
         pause(0.01)
     End Sub
@@ -1349,7 +1350,7 @@ Timeout:
     ''' Stops itself first because one tick outlasts the 200 ms interval: two pauses of 0.125 s, one
     ''' of 0.04 s, and at least 0.1 s of settling in each ReceiveAscii, about 0.49 s. Timer1 is
     ''' restarted only at the end. An exception handled below therefore ends polling until
-    ''' readBtn_Click or Form1_Load starts it again.
+    ''' readBtn_Click or CALRILIO_Load starts it again.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Timer1.Stop()

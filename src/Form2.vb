@@ -1,6 +1,6 @@
 Public Class Form2
     Public Controller As String
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim item0, item1, item2, item3 As String
 
