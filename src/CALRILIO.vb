@@ -133,8 +133,8 @@ Timeout:
     ''' </summary>
     Sub pause(ByRef x As Single)
         'Pauses execution for "time" seconds.
-        Dim Dummy As Single = DateAndTime.Timer
-        Do While DateAndTime.Timer - Dummy < x  'this command dont allow anything to run within these paranthesis for x seconds. application.doevents backs some windows function 
+        Dim start As Single = DateAndTime.Timer
+        Do While DateAndTime.Timer - start < x  'this command dont allow anything to run within these paranthesis for x seconds. application.doevents backs some windows function 
             Application.DoEvents()    'Allows other events to fire while waiting.
         Loop
     End Sub
@@ -235,8 +235,8 @@ Timeout:
 
     Sub readBtn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles readBtn.Click
         Dim limS, TempStatus As String
-        Dim AscPoles As Boolean
-        Dim breaker As String
+        Dim found As Boolean
+        Dim marker As String
 
         ' Stopping Timer1 keeps its VS/VM polling from mixing with these replies during the
         ' pauses. Timer1 and the panels come back at the end only if every step succeeds. An empty
@@ -308,9 +308,9 @@ Timeout:
         SerialPort1.Write("@" + axis + "VST" + Chr(13))
         pause(0.01)
         TempStatus = ReceiveAscii()
-        breaker = "."
-        AscPoles = TempStatus.Contains(breaker)
-        If AscPoles Then
+        marker = "."
+        found = TempStatus.Contains(marker)
+        If found Then
             ' A reply containing "." means brake. Anything else, including an empty reply, selects
             ' freewheel. Where a Checked value changes, the CheckedChanged handlers can send their
             ' own commands while this read is still running.
@@ -325,10 +325,10 @@ Timeout:
         SerialPort1.Write("@" + axis + "VD" + Chr(13))
         pause(0.01)
         TempStatus = ReceiveAscii()
-        breaker = "+"
+        marker = "+"
         ' "+" anywhere in the reply means CW. Anything else, including no reply, shows CCW.
-        AscPoles = TempStatus.Contains(breaker)
-        If AscPoles Then
+        found = TempStatus.Contains(marker)
+        If found Then
             cwRB.Checked = True
             ccwRB.Checked = False
         Else
@@ -340,10 +340,10 @@ Timeout:
         SerialPort1.Write("@" + axis + "VMO" + Chr(13))
         pause(0.01)
         TempStatus = ReceiveAscii()
-        breaker = "A"
+        marker = "A"
         ' "A" anywhere in the reply means analog; otherwise digital is shown.
-        AscPoles = TempStatus.Contains(breaker)
-        If AscPoles Then
+        found = TempStatus.Contains(marker)
+        If found Then
             analogRB.Checked = True
             digitalRB.Checked = False
         Else
@@ -436,22 +436,22 @@ Timeout:
         Dim StartChar As Integer = 1
         Dim LenInput As Integer
         Dim Flag As Boolean
-        Dim Ascii As Integer
+        Dim Digit As Integer
 
         '-------Disregards anything but numbers in the textbox---------------
         LenInput = Len(polesTB.Text)
         i = StartChar
         Do While i <= LenInput   'search through the full length of the string, counting up by 1
             Flag = False
-            For Ascii = 0 To 9
+            For Digit = 0 To 9
                 ' Str puts a leading space before a non-negative number, e.g. Str(7) is " 7", so
                 ' Right(...,1) yields the digit alone. One non-digit clears the whole box, not
                 ' just that character.
-                If Mid(polesTB.Text, i, 1) = Strings.Right(Str(Ascii), 1) Then
+                If Mid(polesTB.Text, i, 1) = Strings.Right(Str(Digit), 1) Then
                     Flag = True
                     Exit For
                 End If
-            Next Ascii
+            Next Digit
             If Flag = False Then polesTB.Text = ""
             i = i + 1
         Loop
@@ -477,18 +477,18 @@ Timeout:
         Dim StartChar As Integer = 1
         Dim LenInput As Integer
         Dim Flag As Boolean
-        Dim Ascii As Integer
+        Dim Digit As Integer
 
         LenInput = Len(digRPMTB.Text)
         i = StartChar
         Do While i <= LenInput
             Flag = False
-            For Ascii = 0 To 9
-                If Mid(digRPMTB.Text, i, 1) = Strings.Right(Str(Ascii), 1) Then
+            For Digit = 0 To 9
+                If Mid(digRPMTB.Text, i, 1) = Strings.Right(Str(Digit), 1) Then
                     Flag = True
                     Exit For
                 End If
-            Next Ascii
+            Next Digit
             If Flag = False Then digRPMTB.Text = ""
             i = i + 1
         Loop
@@ -500,18 +500,18 @@ Timeout:
         Dim StartChar As Integer = 1
         Dim LenInput As Integer
         Dim Flag As Boolean
-        Dim Ascii As Integer
+        Dim Digit As Integer
 
         LenInput = Len(lowLimTB.Text)
         i = StartChar
         Do While i <= LenInput
             Flag = False
-            For Ascii = 0 To 9
-                If Mid(lowLimTB.Text, i, 1) = Strings.Right(Str(Ascii), 1) Then
+            For Digit = 0 To 9
+                If Mid(lowLimTB.Text, i, 1) = Strings.Right(Str(Digit), 1) Then
                     Flag = True
                     Exit For
                 End If
-            Next Ascii
+            Next Digit
             If Flag = False Then lowLimTB.Text = ""
             i = i + 1
         Loop
@@ -523,18 +523,18 @@ Timeout:
         Dim StartChar As Integer = 1
         Dim LenInput As Integer
         Dim Flag As Boolean
-        Dim Ascii As Integer
+        Dim Digit As Integer
 
         LenInput = Len(uppLimTB.Text)
         i = StartChar
         Do While i <= LenInput
             Flag = False
-            For Ascii = 0 To 9
-                If Mid(uppLimTB.Text, i, 1) = Strings.Right(Str(Ascii), 1) Then
+            For Digit = 0 To 9
+                If Mid(uppLimTB.Text, i, 1) = Strings.Right(Str(Digit), 1) Then
                     Flag = True
                     Exit For
                 End If
-            Next Ascii
+            Next Digit
             If Flag = False Then uppLimTB.Text = ""
             i = i + 1
         Loop
@@ -546,19 +546,19 @@ Timeout:
         Dim StartChar As Integer = 1
         Dim LenInput As Integer
         Dim Flag As Boolean
-        Dim Ascii As Integer
+        Dim Digit As Integer
         Dim result As Boolean
 
         LenInput = Len(kpTB.Text)
         i = StartChar
         Do While i <= LenInput
             Flag = False
-            For Ascii = 0 To 9
-                If Mid(kpTB.Text, i, 1) = Strings.Right(Str(Ascii), 1) Then
+            For Digit = 0 To 9
+                If Mid(kpTB.Text, i, 1) = Strings.Right(Str(Digit), 1) Then
                     Flag = True
                     Exit For
                 End If
-            Next Ascii
+            Next Digit
             If Flag = False Then kpTB.Text = ""
             i = i + 1
         Loop
@@ -585,19 +585,19 @@ Timeout:
         Dim StartChar As Integer = 1
         Dim LenInput As Integer
         Dim Flag As Boolean
-        Dim Ascii As Integer
+        Dim Digit As Integer
         Dim result As Boolean
 
         LenInput = Len(kiTB.Text)
         i = StartChar
         Do While i <= LenInput
             Flag = False
-            For Ascii = 0 To 9
-                If Mid(kiTB.Text, i, 1) = Strings.Right(Str(Ascii), 1) Then
+            For Digit = 0 To 9
+                If Mid(kiTB.Text, i, 1) = Strings.Right(Str(Digit), 1) Then
                     Flag = True
                     Exit For
                 End If
-            Next Ascii
+            Next Digit
             If Flag = False Then kiTB.Text = ""
             i = i + 1
         Loop
@@ -620,7 +620,7 @@ Timeout:
     Private Sub kdpTB_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles kdpTB.KeyUp
         Dim i As Integer
         Dim Flag As Boolean
-        Dim Ascii As Integer
+        Dim Digit As Integer
         Dim result As Boolean
 
         If verst = 1 Then
@@ -630,12 +630,12 @@ Timeout:
             i = StartChar
             Do While i <= LenInput
                 Flag = False
-                For Ascii = 0 To 9
-                    If Mid(kdpTB.Text, i, 1) = Strings.Right(Str(Ascii), 1) Then
+                For Digit = 0 To 9
+                    If Mid(kdpTB.Text, i, 1) = Strings.Right(Str(Digit), 1) Then
                         Flag = True
                         Exit For
                     End If
-                Next Ascii
+                Next Digit
                 If Flag = False Then kdpTB.Text = ""
                 i = i + 1
             Loop
@@ -658,7 +658,7 @@ Timeout:
     Private Sub rampTB_KeyUp(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles rampTB.KeyUp
         Dim i As Integer
         Dim Flag As Boolean
-        Dim Ascii As Integer
+        Dim Digit As Integer
         Dim result As Boolean
 
         If verst = 1 Then
@@ -668,12 +668,12 @@ Timeout:
             i = StartChar
             Do While i <= LenInput
                 Flag = False
-                For Ascii = 0 To 9
-                    If Mid(rampTB.Text, i, 1) = Strings.Right(Str(Ascii), 1) Then
+                For Digit = 0 To 9
+                    If Mid(rampTB.Text, i, 1) = Strings.Right(Str(Digit), 1) Then
                         Flag = True
                         Exit For
                     End If
-                Next Ascii
+                Next Digit
                 If Flag = False Then rampTB.Text = ""
                 i = i + 1
             Loop
@@ -702,19 +702,19 @@ Timeout:
         Dim StartChar As Integer = 1
         Dim LenInput As Integer
         Dim Flag As Boolean
-        Dim Ascii As Integer
+        Dim Digit As Integer
         Dim result As Boolean
 
         LenInput = Len(gainTB.Text)
         i = StartChar
         Do While i <= LenInput
             Flag = False
-            For Ascii = 0 To 9
-                If Mid(gainTB.Text, i, 1) = Strings.Right(Str(Ascii), 1) Then
+            For Digit = 0 To 9
+                If Mid(gainTB.Text, i, 1) = Strings.Right(Str(Digit), 1) Then
                     Flag = True
                     Exit For
                 End If
-            Next Ascii
+            Next Digit
             If Flag = False Then gainTB.Text = ""
             i = i + 1
         Loop
@@ -737,19 +737,19 @@ Timeout:
         Dim StartChar As Integer = 1
         Dim LenInput As Integer
         Dim Flag As Boolean
-        Dim Ascii As Integer
+        Dim Digit As Integer
         Dim result As Boolean
 
         LenInput = Len(gainTB.Text)
         i = StartChar
         Do While i <= LenInput
             Flag = False
-            For Ascii = 0 To 9
-                If Mid(gainTB.Text, i, 1) = Strings.Right(Str(Ascii), 1) Then
+            For Digit = 0 To 9
+                If Mid(gainTB.Text, i, 1) = Strings.Right(Str(Digit), 1) Then
                     Flag = True
                     Exit For
                 End If
-            Next Ascii
+            Next Digit
             If Flag = False Then gainTB.Text = ""
             i = i + 1
         Loop
@@ -772,19 +772,19 @@ Timeout:
         Dim StartChar As Integer = 1
         Dim LenInput As Integer
         Dim Flag As Boolean
-        Dim Ascii As Integer
+        Dim Digit As Integer
         Dim result As Boolean
 
         LenInput = Len(ivTB.Text)
         i = StartChar
         Do While i <= LenInput
             Flag = False
-            For Ascii = 0 To 9
-                If Mid(ivTB.Text, i, 1) = Strings.Right(Str(Ascii), 1) Then
+            For Digit = 0 To 9
+                If Mid(ivTB.Text, i, 1) = Strings.Right(Str(Digit), 1) Then
                     Flag = True
                     Exit For
                 End If
-            Next Ascii
+            Next Digit
             If Flag = False Then ivTB.Text = ""
             i = i + 1
         Loop
@@ -1254,13 +1254,13 @@ Timeout:
         If connected = True Then
             SerialPort1.Write("@%" + Chr(13))
             pause(0.05)
-            Dim VarLen As String = ReceiveAscii()
+            Dim axisReply As String = ReceiveAscii()
             ' A one- or two-character reply loses its last character, e.g. "3"+CR becomes "3". A
             ' numeric result, or a reply of any other length, sets axis to "#". A short
             ' non-numeric reply leaves axis as it was.
-            If Len(VarLen) > 0 And Len(VarLen) < 3 Then  'or "0=0"
-                VarLen = Strings.Left(VarLen, Len(VarLen) - 1)
-                If IsNumeric(VarLen) = True Then axis = "#"
+            If Len(axisReply) > 0 And Len(axisReply) < 3 Then  'or "0=0"
+                axisReply = Strings.Left(axisReply, Len(axisReply) - 1)
+                If IsNumeric(axisReply) = True Then axis = "#"
             Else : axis = "#"
             End If
         End If
@@ -1282,22 +1282,22 @@ Timeout:
     End Sub
 
     Private Sub LanletoautomationcomToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles LanletoautomationcomToolStripMenuItem.Click
-        Dim dummy As Integer
-        Dim browser As String = "open"
+        Dim result As Integer
+        Dim operation As String = "open"
         Dim Location As String = "http://www.motorvendor.example"
         ' "" rather than Nothing for the parameters: Mono cannot pass Nothing to a Declare's String.
-        dummy = ShellExecute(Me.Handle.ToInt32, browser, Location, "", "", 0)
+        result = ShellExecute(Me.Handle.ToInt32, operation, Location, "", "", 0)
         ' Win32 ShellExecute returns a value greater than 32 on success.
-        If dummy < 32 Then MsgBox("There was an error trying to open the web site", MsgBoxStyle.Critical)
+        If result < 32 Then MsgBox("There was an error trying to open the web site", MsgBoxStyle.Critical)
     End Sub
 
     Private Sub MDC100ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles MDC100ToolStripMenuItem.Click
-        Dim dummy As Integer
-        Dim browser As String = "open"
+        Dim result As Integer
+        Dim operation As String = "open"
         Dim Location As String = My.Application.Info.DirectoryPath & "\L011213 - MDC100-050101USB.pdf"
-        dummy = ShellExecute(Me.Handle.ToInt32, browser, Location, "", "", 0)
+        result = ShellExecute(Me.Handle.ToInt32, operation, Location, "", "", 0)
         ' Same test as the web link: a result below 32 shows the error box.
-        If dummy < 32 Then MsgBox("There was an error trying to open the file", MsgBoxStyle.Critical)
+        If result < 32 Then MsgBox("There was an error trying to open the file", MsgBoxStyle.Critical)
     End Sub
 
     Private Sub dspBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dspBtn.Click
@@ -1356,20 +1356,20 @@ Timeout:
         Timer1.Stop()
         Try
             If SerialPort1.IsOpen Then
-                Dim limS, breaker As String
+                Dim limS, reply As String
 
                 SerialPort1.Write("@" + axis + "VS" + Chr(13))
                 pause(0.125)
-                breaker = ReceiveAscii()
-                limS = breaker.Trim("S"c)
+                reply = ReceiveAscii()
+                limS = reply.Trim("S"c)
                 limS = limS.Trim(Chr(13))
                 If IsNumeric(limS) Then spTB.Text = limS
                 pause(0.04)
 
                 SerialPort1.Write("@" + axis + "VM" + Chr(13))
                 pause(0.125)
-                breaker = ReceiveAscii()
-                limS = breaker.Trim("M"c)
+                reply = ReceiveAscii()
+                limS = reply.Trim("M"c)
                 limS = limS.Trim(Chr(13))
                 If IsNumeric(limS) Then speedTb.Text = limS
             Else
