@@ -33,7 +33,7 @@ Public Class AxisDefine
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         If tbAxis.Text = "" Then Exit Sub
-        CALRILIO.SerialPort1.Write("@~" + tbAxis.Text + Chr(&HD))
+        CALRILIO.SerialPort1.Write("@~" + tbAxis.Text + Chr(13))
         CALRILIO.axis = tbAxis.Text
         Me.Close()
     End Sub
