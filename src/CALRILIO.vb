@@ -93,11 +93,10 @@ Public Class CALRILIO
     ''' </summary>
     Function ReceiveAscii() As String 'this functions reads reults from the serial port
         'Reads data received on the serial port as ASCII. Waits DefaultTimeout
-        Dim timeOut As Single = DateAndTime.Timer
-        Dim Reading As String
+        Dim start As Single = DateAndTime.Timer
         While SerialPort1.BytesToRead = 0   'Waits for data to arrive or timeout
             Application.DoEvents()
-            If DateAndTime.Timer - timeOut > DefaultTimeout Then GoTo Timeout
+            If DateAndTime.Timer - start > DefaultTimeout Then GoTo Timeout
         End While
 
         'sending the command takes longer at 115000 baud and is returning each part
@@ -116,14 +115,12 @@ Public Class CALRILIO
         ' A handler run during the pauses may have taken the reply; Mono's ReadExisting would then
         ' wait for ever.
         If SerialPort1.BytesToRead = 0 Then GoTo Timeout
-        Reading = SerialPort1.ReadExisting
-        Return Reading
+        Return SerialPort1.ReadExisting
 
 Timeout:
         'Error message if a data is not in the port
-        Reading = ""
         ErrorMessage = "ERROR: There is no data in the serial port!"
-        Return Reading
+        Return ""
     End Function
 
     ''' <summary>
@@ -193,8 +190,7 @@ Timeout:
         End If
         If DisplayedErrors = Nothing Then DisplayedErrors = "0: There are no errors!"
         MsgBox(DisplayedErrors)
-        ' Focus() is called for its effect; the Boolean compared with False is discarded.
-        Me.errBtn.Focus.Equals(False) 'this prevents mouse over highlight of the button
+        Me.errBtn.Focus() 'this prevents mouse over highlight of the button
         Timer1.Start()
 
     End Sub
@@ -226,7 +222,7 @@ Timeout:
         SerialPort1.Write("@" + axis + "F" + Chr(13))
         pause(0.05)
         readBtn_Click(Connect.connectBtn, New System.EventArgs())
-        Me.fRBtn.Focus.Equals(False)
+        Me.fRBtn.Focus()
         Me.fRBtn.Enabled = False
         pause(0.01)
         Me.fRBtn.Enabled = True
@@ -570,9 +566,7 @@ Timeout:
         ' range: 0-255.
         If Flag = True Then
             result = False
-            Dim value As String 'convert the string of entered data to a number
-            value = kpTB.Text
-            Dim num As Integer = CType(value, Integer)
+            Dim num As Integer = CType(kpTB.Text, Integer)
             If num < 256 Then  ' check to see if the number falls in the range specified
                 result = True
             End If
@@ -605,10 +599,7 @@ Timeout:
         ' The check allows 0-255; MaxLength 3 on kiTB lets every value of it be typed.
         If Flag = True Then
             result = False
-            Dim value As String
-            value = kiTB.Text
-
-            Dim num As Integer = CType(value, Integer)
+            Dim num As Integer = CType(kiTB.Text, Integer)
 
             If num < 256 Then
                 result = True
@@ -643,9 +634,7 @@ Timeout:
             If Flag = True Then
                 result = False
 
-                Dim value As String
-                value = kdpTB.Text
-                Dim num As Integer = CType(value, Integer)
+                Dim num As Integer = CType(kdpTB.Text, Integer)
                 ' Accepted range 0-1023. The check runs only when verst is 1.
                 If num < 1024 Then
                     result = True
@@ -681,9 +670,7 @@ Timeout:
             If Flag = True Then
                 result = False
 
-                Dim value As String
-                value = rampTB.Text
-                Dim num As Integer = CType(value, Integer)
+                Dim num As Integer = CType(rampTB.Text, Integer)
                 ' Accepted range 0-99. The check runs only when verst is 1.
                 If num < 100 Then
                     result = True
@@ -721,10 +708,7 @@ Timeout:
 
         If Flag = True Then
             result = False
-            Dim value As String
-            value = gainTB.Text
-
-            Dim num As Integer = CType(value, Integer)
+            Dim num As Integer = CType(gainTB.Text, Integer)
             If num < 101 Then
                 result = True
             End If
@@ -756,10 +740,7 @@ Timeout:
 
         If Flag = True Then
             result = False
-            Dim value As String
-            value = gainTB.Text
-
-            Dim num As Integer = CType(value, Integer)
+            Dim num As Integer = CType(gainTB.Text, Integer)
             If num < 101 Then
                 result = True
             End If
@@ -791,10 +772,7 @@ Timeout:
 
         If Flag = True Then
             result = False
-            Dim value As String
-            value = ivTB.Text
-
-            Dim num As Integer = CType(value, Integer)
+            Dim num As Integer = CType(ivTB.Text, Integer)
             ' Accepted range 0-100.
             If num < 101 Then
                 result = True
@@ -849,12 +827,10 @@ Timeout:
     End Sub
 
     Private Sub lowLimTB_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles lowLimTB.LostFocus
-        Dim Temp3 As String
         Dim LowerLim As Integer = 0
         Dim value As Integer
         If lowLimTB.Text = Nothing Or SerialPort1.IsOpen = False Then Exit Sub
         Temp2 = lowLimTB.Text
-        Temp3 = Temp2
         value = Convert.ToInt32(Temp2)
         If lblController.Text = "BLWS23MDC" Then
             If value < 0 Or value > 4000 Then
@@ -1098,12 +1074,12 @@ Timeout:
     ''' switch to analog, the start command S is sent unless the shown speed starts with "0".
     ''' </summary>
     Private Sub analogRB_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles analogRB.CheckedChanged
-        Dim Temp1 As String
-        Temp1 = speedTb.Text
+        Dim speed As String
+        speed = speedTb.Text
         If analogRB.Checked = True Then
             SerialPort1.Write("@" + axis + "A" + Chr(13))
             pause(0.05)
-            If Temp1.StartsWith("0") Then
+            If speed.StartsWith("0") Then
             Else
                 SerialPort1.Write("@" + axis + "S" + Chr(13))
                 pause(0.05)
@@ -1119,15 +1095,13 @@ Timeout:
     ''' turns, brakeBtn_Click sends it. "," is freewheel and "." is brake.
     ''' </summary>
     Private Sub freewheelRB_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles freewheelRB.CheckedChanged
-        Dim Temp3 As String
-        Temp3 = speedTb.Text
         If freewheelRB.Checked = True Then
-            If Temp3.StartsWith("0") Then
+            If speedTb.Text.StartsWith("0") Then
                 SerialPort1.Write("@" + axis + "," + Chr(13))
                 pause(0.05)
             End If
         Else
-            If Temp3.StartsWith("0") Then
+            If speedTb.Text.StartsWith("0") Then
                 SerialPort1.Write("@" + axis + "." + Chr(13))
                 pause(0.05)
             End If
@@ -1149,7 +1123,7 @@ Timeout:
             SerialPort1.Write("@" + axis + "." + Chr(13))
             pause(0.3)
             StopRead = True
-            Me.brakeBtn.Focus.Equals(False)
+            Me.brakeBtn.Focus()
             Me.brakeBtn.Enabled = False
             pause(0.01)
             Me.brakeBtn.Enabled = True
@@ -1159,7 +1133,7 @@ Timeout:
             SerialPort1.Write("@" + axis + "," + Chr(13))
             pause(0.3)
             StopRead = True
-            Me.brakeBtn.Focus.Equals(False)
+            Me.brakeBtn.Focus()
             Me.brakeBtn.Enabled = False
             pause(0.01)
             Me.brakeBtn.Enabled = True

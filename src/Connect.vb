@@ -40,7 +40,6 @@ Public Class Connect
         portComboBox.Enabled = False
 
         Dim temp As String
-        Dim time1 As Single
 
         CALRILIO.Flag = False
 
@@ -66,8 +65,7 @@ Public Class Connect
                 If CALRILIO.SerialPort1.IsOpen = True Then
 
                     CALRILIO.SerialPort1.Write("@#$" & Chr(13))
-                    time1 = 0.05
-                    CALRILIO.pause(time1)
+                    CALRILIO.pause(0.05)
 
                     temp = CALRILIO.ReceiveAscii
 
@@ -89,8 +87,7 @@ Public Class Connect
 
 
                         CALRILIO.SerialPort1.Write("@%" & Chr(13))
-                        time1 = 0.05
-                        CALRILIO.pause(time1)
+                        CALRILIO.pause(0.05)
 
                         temp = CALRILIO.ReceiveAscii
 
