@@ -1389,20 +1389,17 @@ Timeout:
         For Each c In Panel3.Controls
             ' The exact-type test matches TextBox only; a subclass of TextBox would be skipped.
             If c.GetType() Is GetType(System.Windows.Forms.TextBox) Then
-                Dim txtContentX As TextBox = c
-                txtContentX.Text = Nothing
+                c.Text = Nothing
             End If
         Next c
         For Each c In Panel4.Controls
             If c.GetType() Is GetType(System.Windows.Forms.TextBox) Then
-                Dim txtContentX As TextBox = c
-                txtContentX.Text = Nothing
+                c.Text = Nothing
             End If
         Next c
         For Each c In Panel5.Controls
             If c.GetType() Is GetType(System.Windows.Forms.TextBox) Then
-                Dim txtContentX As TextBox = c
-                txtContentX.Text = Nothing
+                c.Text = Nothing
             End If
         Next c
     End Sub

@@ -201,31 +201,25 @@ Public Class Connect
     Private Sub ClearFields()
 
         Dim ctl As Control
-        Dim tb As TextBox
         Dim ctl2 As Control
-        Dim tb2 As TextBox
         Dim ctl3 As Control
-        Dim tb3 As TextBox
 
 
         For Each ctl In CALRILIO.Panel3.Controls
             If ctl.GetType() Is GetType(TextBox) Then
-                tb = DirectCast(ctl, TextBox)
-                tb.Text = vbNullString
+                ctl.Text = vbNullString
             End If
         Next
 
         For Each ctl2 In CALRILIO.Panel4.Controls
             If ctl2.GetType() Is GetType(TextBox) Then
-                tb2 = DirectCast(ctl2, TextBox)
-                tb2.Text = vbNullString
+                ctl2.Text = vbNullString
             End If
         Next
 
         For Each ctl3 In CALRILIO.Panel5.Controls
             If ctl3.GetType() Is GetType(TextBox) Then
-                tb3 = DirectCast(ctl3, TextBox)
-                tb3.Text = vbNullString
+                ctl3.Text = vbNullString
             End If
         Next
 

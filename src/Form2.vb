@@ -2,21 +2,12 @@ Public Class Form2
     Public Controller As String
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim item0, item1, item2, item3 As String
-
-        item0 = "MDC100-050101USB"
-
-        item1 = "BLWS23MDC"
-
-        item2 = "BLY17MDC"
-
-        item3 = "BLY34MDC"
         controllerComboBox.Items.Clear()
 
-        controllerComboBox.Items.Add(item0)
-        controllerComboBox.Items.Add(item1)
-        controllerComboBox.Items.Add(item2)
-        controllerComboBox.Items.Add(item3)
+        controllerComboBox.Items.Add("MDC100-050101USB")
+        controllerComboBox.Items.Add("BLWS23MDC")
+        controllerComboBox.Items.Add("BLY17MDC")
+        controllerComboBox.Items.Add("BLY34MDC")
 
         ' Polling is paused only while connected; FormClosed restarts it. A label matching no item
         ' leaves nothing selected.
